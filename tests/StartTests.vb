@@ -8,7 +8,7 @@ Imports Xunit
 Public Class StartTests
 
     <Fact>
-    Public Sub MyApplicationOpensForm1OnTheGalleryPage()
+    Public Sub MyApplicationShowsForm1()
         Dim appType As Type = GetType(Form1).Assembly.GetType("WindowsApplication1.My.MyApplication")
         Dim app As Object = Activator.CreateInstance(appType)
         appType.GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(app, Nothing)
