@@ -17,6 +17,7 @@ Public Class Form1
             Dim p As Progress = New Progress()
             p.Setup(url, fileName)
             p.ShowDialog(Me)
+            p.Dispose()
 
         End If
     End Sub
