@@ -11,8 +11,8 @@ Public Class Form1
 
             Dim url As String = e.Url.AbsoluteUri.Substring(11)
             Dim fileName As String = IO.Path.GetFileName(url)
-            Dim fullName As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyPictures, "gallery-host.example Wallpapers")
-            fileName = IO.Path.Combine(fullName, fileName)
+            Dim folder As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyPictures, "gallery-host.example Wallpapers")
+            fileName = IO.Path.Combine(folder, fileName)
 
             Dim p As Progress = New Progress()
             p.Setup(url, fileName)
